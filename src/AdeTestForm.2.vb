@@ -1,0 +1,5 @@
+Partial Public Class AdeTestForm
+    Inherits System.Windows.Forms.Form
+
+
+End Class
