@@ -1049,6 +1049,7 @@ Partial Public Class AdeTestForm
         Me.TableGridStyle.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.IndexColumn, Me.PositionColumn})
         Me.TableGridStyle.HeaderFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.TableGridStyle.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.TableGridStyle.MappingName = "Subscripts"
         Me.TableGridStyle.RowHeadersVisible = False
         '
         'IndexColumn
@@ -1056,6 +1057,7 @@ Partial Public Class AdeTestForm
         Me.IndexColumn.Format = ""
         Me.IndexColumn.FormatInfo = Nothing
         Me.IndexColumn.HeaderText = "Index"
+        Me.IndexColumn.MappingName = "Index"
         Me.IndexColumn.ReadOnly = True
         Me.IndexColumn.Width = 75
         '
@@ -1064,6 +1066,7 @@ Partial Public Class AdeTestForm
         Me.PositionColumn.Format = ""
         Me.PositionColumn.FormatInfo = Nothing
         Me.PositionColumn.HeaderText = "Item"
+        Me.PositionColumn.MappingName = "Item"
         Me.PositionColumn.Width = 75
         '
         'NumDimsBox

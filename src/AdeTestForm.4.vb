@@ -357,7 +357,7 @@ Partial Public Class AdeTestForm
         End If
     End Sub
 
-    Private Sub EvaluationTimeLimitBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EvaluationTimeLimitBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EvaluationTimeLimitBox.ValueChanged
         Dim caObjectNode As CAObjectTreeNode = CType(ObjectTreeView.SelectedNode, CAObjectTreeNode)
         If caObjectNode IsNot Nothing Then
             caObjectNode.m_obj.MethodEvaluationTimeLimit = Convert.ToInt32(EvaluationTimeLimitBox.Value)

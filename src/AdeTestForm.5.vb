@@ -227,7 +227,7 @@ Partial Public Class AdeTestForm
         End If
     End Sub
 
-    Private Sub GetIndexObjectButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GetIndexObjectButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GetIndexObjectButton.Click
         Dim treeNode As CATableTreeNode
         Dim tab As CATable
         Dim i As Integer
@@ -296,7 +296,7 @@ Partial Public Class AdeTestForm
         SwapIndexOrder(TableGrid.CurrentCell.RowNumber + 1, TableGrid.CurrentCell.RowNumber)
     End Sub
 
-    Private Sub UpdateButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UpdateButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateButton.Click
         Dim tab As CATable
 
         tab = CType(Me.ObjectTreeView.SelectedNode, CATableTreeNode).m_tab
@@ -308,12 +308,12 @@ Partial Public Class AdeTestForm
         End If
     End Sub
 
-    Private Sub IndexRelease_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub IndexRelease_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IndexRelease.Click
         Me.HidePanels()
         CType(Me.ObjectTreeView.SelectedNode, CAIndexTreeNode).Release()
     End Sub
 
-    Private Sub IndexRenameButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub IndexRenameButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IndexRenameButton.Click
         Dim index As CAIndex
         Dim treeNode As CAIndexTreeNode
 
@@ -324,7 +324,7 @@ Partial Public Class AdeTestForm
         treeNode.UpdatePanel(Me)
     End Sub
 
-    Private Sub GetNumberByValueButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GetNumberByValueButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GetNumberByValueButton.Click
         Dim ind As CAIndex
 
         ind = CType(Me.ObjectTreeView.SelectedNode, CAIndexTreeNode).m_indObj
@@ -332,7 +332,7 @@ Partial Public Class AdeTestForm
         Me.IndexPositionBox.Text = ind.GetNumberByValue(Me.IndexValueBox.Text) & ""
     End Sub
 
-    Private Sub GetValueByNumberButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GetValueByNumberButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GetValueByNumberButton.Click
         Dim pos As Integer
         Dim index As CAIndex
 
@@ -356,7 +356,7 @@ Partial Public Class AdeTestForm
         End If
     End Sub
 
-    Private Sub SubscriptButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SubscriptButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SubscriptButton.Click
         Dim treeNode As CATableTreeNode
         Dim tab As CATable
         Dim i As Integer
@@ -382,7 +382,7 @@ Partial Public Class AdeTestForm
         End If
     End Sub
 
-    Private Sub SliceButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SliceButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SliceButton.Click
         Dim treeNode As CATableTreeNode
         Dim tab As CATable
         Dim i As Integer
@@ -455,14 +455,14 @@ Partial Public Class AdeTestForm
         End Select
     End Sub
 
-    Private Sub RenderingStyleButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RenderingStyleButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RenderingStyleButton.Click
         Dim treeNode As CATableTreeNode
 
         treeNode = CType(Me.ObjectTreeView.SelectedNode, CATableTreeNode)
         DoDefaultRenderingStyleButtonClick("RenderingStyle for " + treeNode.Text, treeNode.m_tab.RenderingStyle)
     End Sub
 
-    Private Sub ReleaseRSButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReleaseRSButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReleaseRSButton.Click
         Me.HidePanels()
         CType(Me.ObjectTreeView.SelectedNode, CARenderingStyleTreeNode).Release()
     End Sub
@@ -485,37 +485,37 @@ Partial Public Class AdeTestForm
         ObjectTreeView.SelectedNode = rsTreeNode
     End Sub
 
-    Private Sub DefaultDefTabRenderingStyleButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DefaultDefTabRenderingStyleButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DefaultDefTabRenderingStyleButton.Click
         Dim engTreeNode As CAEngineTreeNode
 
         engTreeNode = CType(Me.ObjectTreeView.SelectedNode, CAEngineTreeNode)
         DoDefaultRenderingStyleButtonClick("Default RenderingStyle for DefTables:", engTreeNode.m_ade.DefaultDefTableRenderingStyle)
     End Sub
 
-    Private Sub DefaultRenderingStyleButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DefaultRenderingStyleButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DefaultRenderingStyleButton.Click
         Dim engTreeNode As CAEngineTreeNode
 
         engTreeNode = CType(Me.ObjectTreeView.SelectedNode, CAEngineTreeNode)
         DoDefaultRenderingStyleButtonClick("Default RenderingStyle for results:", engTreeNode.m_ade.DefaultRenderingStyle)
     End Sub
 
-    Private Sub GeneralExpressionCheckbox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GeneralExpressionCheckbox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GeneralExpressionCheckbox.CheckedChanged
         CType(Me.ObjectTreeView.SelectedNode, CARenderingStyleTreeNode).m_rsObj.GeneralExpression = Me.GeneralExpressionCheckbox.Checked
     End Sub
 
-    Private Sub NumberAsTextCheckbox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NumberAsTextCheckbox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumberAsTextCheckbox.CheckedChanged
         CType(Me.ObjectTreeView.SelectedNode, CARenderingStyleTreeNode).m_rsObj.NumberAsText = Me.NumberAsTextCheckbox.Checked
     End Sub
 
-    Private Sub FullPrecisionCheckbox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FullPrecisionCheckbox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FullPrecisionCheckbox.CheckedChanged
         CType(Me.ObjectTreeView.SelectedNode, CARenderingStyleTreeNode).m_rsObj.FullPrecision = Me.FullPrecisionCheckbox.Checked
     End Sub
 
-    Private Sub ReferenceAsTextCheckbox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReferenceAsTextCheckbox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReferenceAsTextCheckbox.CheckedChanged
         CType(Me.ObjectTreeView.SelectedNode, CARenderingStyleTreeNode).m_rsObj.ReferenceAsText = Me.ReferenceAsTextCheckbox.Checked
     End Sub
 
-    Private Sub StringQuotesRadio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub StringQuotesRadio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DoubleQuoteRadio.CheckedChanged, SingleQuoteRadio.CheckedChanged, NoQuotesRadio.CheckedChanged
         Dim r As CARenderingStyle
 
         r = CType(Me.ObjectTreeView.SelectedNode, CARenderingStyleTreeNode).m_rsObj
@@ -529,7 +529,7 @@ Partial Public Class AdeTestForm
         End If
     End Sub
 
-    Private Sub HandleFormat_CheckChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VarTermSentenceCaseRadio.CheckedChanged
+    Private Sub HandleFormat_CheckChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VarTermSentenceCaseRadio.CheckedChanged, VarTermTitleRadio.CheckedChanged, VarTermIdentRadio.CheckedChanged, VarTermCAObjectRadio.CheckedChanged
         Dim r As CARenderingStyle
 
         r = CType(Me.ObjectTreeView.SelectedNode, CARenderingStyleTreeNode).m_rsObj
@@ -546,7 +546,7 @@ Partial Public Class AdeTestForm
         End If
     End Sub
 
-    Private Sub CloseImageButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CloseImageButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseImageButton.Click
         Dim imgNode As ADETreeNode
 
         imgNode = Me.ObjectTreeView.SelectedNode
@@ -554,15 +554,15 @@ Partial Public Class AdeTestForm
         imgNode.Release()
     End Sub
 
-    Private Sub NewLineAsCRLFCheckbox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NewLineAsCRLFCheckbox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewLineAsCRLFCheckbox.CheckedChanged
         CType(Me.ObjectTreeView.SelectedNode, CARenderingStyleTreeNode).m_rsObj.NewLineAsCRLF = Me.NewLineAsCRLFCheckbox.Checked
     End Sub
 
-    Private Sub PictureAsTextCheckbox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PictureAsTextCheckbox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureAsTextCheckbox.CheckedChanged
         CType(Me.ObjectTreeView.SelectedNode, CARenderingStyleTreeNode).m_rsObj.PictureAsText = Me.PictureAsTextCheckbox.Checked
     End Sub
 
-    Private Sub DefaultEvaluationTimeLimitBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DefaultEvaluationTimeLimitBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DefaultEvaluationTimeLimitBox.ValueChanged
         Dim engineTreeNode As CAEngineTreeNode
 
         engineTreeNode = CType(Me.ObjectTreeView.SelectedNode, CAEngineTreeNode)
@@ -659,7 +659,7 @@ Class CAEngineTreeNode
         form.Label2.Text = "CAEngine " & instNum & ":"
         form.ErrorCodeBox.Text = m_ade.ErrorCode.ToString
         form.ErrorTextBox.Text = m_ade.ErrorText
-        form.DefaultEvaluationTimeLimitBox.Text = m_ade.DefaultEvaluationTimeLimit.ToString
+        form.DefaultEvaluationTimeLimitBox.Value = m_ade.DefaultEvaluationTimeLimit
         form.MaxMemoryLimitBox.Value = m_ade.MaxMemoryLimit
         form.OutputBufferBox.Text = m_ade.OutputBuffer
         form.CurrentModuleBox.Text = m_ade.CurrentModule.Name
@@ -728,7 +728,7 @@ Class CAObjectTreeNode
         ' The combo's item order must match the numeric ResultType values, because the value is
         ' used directly as an index.
         form.ResultTypeCombo.SelectedIndex = CInt(m_obj.ResultType)
-        form.EvaluationTimeLimitBox.Text = m_obj.MethodEvaluationTimeLimit.ToString()
+        form.EvaluationTimeLimitBox.Value = m_obj.MethodEvaluationTimeLimit
 
         ' Codes -1 to 11 get a label. Any other code is shown as its raw number.
         Select Case m_obj.DefinitionType
