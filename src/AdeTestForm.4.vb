@@ -264,8 +264,9 @@ Partial Public Class AdeTestForm
                 If obj IsNot Nothing Then
                     Dim childNode As CAObjectTreeNode
                     ' All children of the engine node must be CAObjectTreeNode. Nodes are compared
-                    ' against obj before DeleteObject runs, while obj can still be read.
-                    For Each childNode In adeNode.Nodes
+                    ' against obj before DeleteObject runs, while obj can still be read. A copy of
+                    ' the node list is walked, so that removing a node skips none after it.
+                    For Each childNode In New ArrayList(adeNode.Nodes)
                         ' Matching on both Name and ClassType removes every node for this object,
                         ' including duplicates left by repeated GetObjectByName calls.
                         If childNode.m_obj.Name = obj.Name And childNode.m_obj.ClassType = obj.ClassType Then

@@ -146,8 +146,9 @@ Namespace ADEW
         End Function
 
         Private Function ParseName() As String
+            Dim c As String = Peek()
             Dim start As Integer = m_pos
-            If Peek() = "" OrElse Not Char.IsLetter(m_text(m_pos)) Then
+            If c = "" OrElse Not Char.IsLetter(c(0)) Then
                 Throw New EvalException("Unexpected '" & m_text.Substring(m_pos) & "' in " & m_text)
             End If
             While m_pos < m_text.Length AndAlso (Char.IsLetterOrDigit(m_text(m_pos)) Or m_text(m_pos) = "_"c)
