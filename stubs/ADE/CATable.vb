@@ -80,12 +80,12 @@ Namespace ADEW
             End Get
         End Property
 
-        ' The free dimension of m_data named name, or -1 with the error set.
-        Private Function FindDim(ByVal name As String) As Integer
+        ' The free dimension of m_data named indexName, or -1 with the error set.
+        Private Function FindDim(ByVal indexName As String) As Integer
             For Each d As Integer In m_order
-                If String.Equals(m_data.Dims(d).Name, name, StringComparison.OrdinalIgnoreCase) Then Return d
+                If String.Equals(m_data.Dims(d).Name, indexName, StringComparison.OrdinalIgnoreCase) Then Return d
             Next
-            Engine.SetError(19, Name & " has no index " & name & ".")
+            Engine.SetError(19, Name & " has no index " & indexName & ".")
             Return -1
         End Function
 

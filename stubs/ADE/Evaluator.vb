@@ -59,24 +59,21 @@ Namespace ADEW
         End Sub
 
         Private Function ParseSum() As Expr
-            Dim e As Expr = ParseProduct()
-            While Peek() = "+" Or Peek() = "-"
-                Dim op As New Expr(m_text(m_pos), Nothing)
-                m_pos += 1
-                op.Items.Add(e)
-                op.Items.Add(ParseProduct())
-                e = op
-            End While
-            Return e
+            Return ParseOperators("+-", AddressOf ParseProduct)
         End Function
 
         Private Function ParseProduct() As Expr
-            Dim e As Expr = ParseUnary()
-            While Peek() = "*" Or Peek() = "/"
+            Return ParseOperators("*/", AddressOf ParseUnary)
+        End Function
+
+        ' operand, then any number of (one of ops, operand), grouped from the left.
+        Private Function ParseOperators(ByVal ops As String, ByVal operand As Func(Of Expr)) As Expr
+            Dim e As Expr = operand()
+            While Peek() <> "" AndAlso ops.Contains(Peek())
                 Dim op As New Expr(m_text(m_pos), Nothing)
                 m_pos += 1
                 op.Items.Add(e)
-                op.Items.Add(ParseUnary())
+                op.Items.Add(operand())
                 e = op
             End While
             Return e
