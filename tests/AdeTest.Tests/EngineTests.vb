@@ -24,7 +24,10 @@ Public Class EngineTests
         Assert.Equal({"Could not create a CAEngine because: No engine licence can be had here."}, messages)
         Assert.Equal(1, Form.ObjectTreeView.Nodes.Count)
         Dim outOfProcess As New CAEngineTreeNode(New ADEW.CAEngine, False, Form)
-        Assert.Equal("CAEngine " & outOfProcess.instNum & " (out of process)", outOfProcess.Text)
+        Form.ObjectTreeView.Nodes.Add(outOfProcess)
+        SelectNode(outOfProcess)
+        Assert.Equal("CAEngine " & outOfProcess.instNum & " (out of process)", Selected.Text)
+        Assert.Equal("CAEngine " & outOfProcess.instNum & ":", Form.Label2.Text)
     End Sub
 
     <Fact>
