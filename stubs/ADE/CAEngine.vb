@@ -366,15 +366,17 @@ Namespace ADEW
                 Dim bad As Boolean
                 If current Is Nothing Then
                     Dim parts() As String = line.Split(" "c)
+                    Dim cls As String = Nothing
                     bad = parts.Length <> 2 OrElse Not IsIdentifier(parts(1))
                     If Not bad Then
-                        bad = FindClass(parts(0)) Is Nothing
+                        cls = FindClass(parts(0))
+                        bad = cls Is Nothing
                         For Each o As CAObject In objs
                             bad = bad Or String.Equals(o.Name, parts(1), StringComparison.OrdinalIgnoreCase)
                         Next
                     End If
                     If Not bad Then
-                        current = New CAObject(Me, parts(1), FindClass(parts(0)), Nothing)
+                        current = New CAObject(Me, parts(1), cls, Nothing)
                         objs.Add(current)
                     End If
                 Else

@@ -273,9 +273,9 @@ Namespace ADEW
                 For Each n As Double In numbers
                     largest = Math.Max(largest, n)
                 Next
+                Dim width As Integer = GraphWidth \ Math.Max(numbers.Count, 1)
                 For i As Integer = 0 To numbers.Count - 1
                     Dim height As Integer = If(largest > 0 And numbers(i) > 0, CInt(numbers(i) / largest * (GraphHeight - 10)), 0)
-                    Dim width As Integer = GraphWidth \ numbers.Count
                     g.FillRectangle(Brushes.SteelBlue, i * width + 2, GraphHeight - height, Math.Max(width - 4, 1), height)
                 Next
             End Using
