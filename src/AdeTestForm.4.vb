@@ -490,7 +490,7 @@ Partial Public Class AdeTestForm
             Return
         End If
 
-        If wantUpdate = False Then env.UpdatePanel(Me)
+        If wantUpdate Then env.UpdatePanel(Me)
     End Sub
 
     Private Function DoPictureToFile(ByVal obj As ADEW.CAObject, ByVal filename As String, ByVal mimeType As String) As Boolean

@@ -110,7 +110,7 @@ Partial Public Class AdeTestForm
                 Try
                     ' A quoted cell is passed as label text with the quotes stripped, e.g. "East"
                     ' in quotes becomes East. An unquoted cell must parse as an integer, e.g. 3.
-                    If item.StartsWith("""") And item.EndsWith("""") Then
+                    If item.Length > 1 And item.StartsWith("""") And item.EndsWith("""") Then
                         subscripts(i) = item.Substring(1, item.Length - 2)
                     Else
                         subscripts(i) = Integer.Parse(item)
@@ -608,10 +608,10 @@ Class ADETreeNode
 
     ''' <summary>
     ''' Children are released before this node is removed, so their engine objects are released
-    ''' before the parent's.
+    ''' before the parent's. Each child removes itself, so a copy of the list is walked.
     ''' </summary>
     Public Overridable Sub Release()
-        For Each tNode As ADETreeNode In Me.Nodes
+        For Each tNode As ADETreeNode In New ArrayList(Me.Nodes)
             tNode.Release()
         Next
         Remove()
