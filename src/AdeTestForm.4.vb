@@ -34,7 +34,7 @@ Partial Public Class AdeTestForm
         Catch oom As OutOfMemoryException
             engine = Nothing
         End Try
-        If license Is Nothing = False Then
+        If license IsNot Nothing Then
             ReleaseComObject(license)
         End If
         If engine Is Nothing Then
@@ -170,11 +170,10 @@ Partial Public Class AdeTestForm
             If (obj.Parent Is Nothing) Then
                 Exit Do
             End If
-            Dim parentNode As Object = obj.Parent
-            obj = parentNode
+            obj = obj.Parent
         Loop
         ' Returns Nothing when the root is not an engine node.
-        If GetType(CAEngineTreeNode).IsInstanceOfType(obj) Then
+        If TypeOf obj Is CAEngineTreeNode Then
             AdeEngine = CType(obj, CAEngineTreeNode).m_ade
         Else
             AdeEngine = Nothing
@@ -260,7 +259,6 @@ Partial Public Class AdeTestForm
             Case "DeleteObject"
                 Dim obj As ADEW.CAObject = engine.GetObjectByName(param1)
                 rv = "Not found"
-                Dim selectedNode As CAObjectTreeNode = CType(param1Objects.SelectedItem, CAObjectTreeNode)
                 If obj IsNot Nothing Then
                     Dim childNode As CAObjectTreeNode
                     ' All children of the engine node must be CAObjectTreeNode. Nodes are compared
@@ -336,8 +334,8 @@ Partial Public Class AdeTestForm
 
         ' The selection may have moved to a new object node above, so the panel is refreshed for
         ' whichever node is now selected.
-        Dim foo As ADETreeNode = CType(ObjectTreeView.SelectedNode, ADETreeNode)
-        If foo IsNot Nothing Then foo.UpdatePanel(Me)
+        Dim currentNode As ADETreeNode = CType(ObjectTreeView.SelectedNode, ADETreeNode)
+        If currentNode IsNot Nothing Then currentNode.UpdatePanel(Me)
     End Sub
 
     Private Sub ResultTypeCombo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResultTypeCombo.SelectedIndexChanged
@@ -358,7 +356,7 @@ Partial Public Class AdeTestForm
         End If
     End Sub
 
-    Private Sub EvaluationTimeLimitBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EvaluationTimeLimitBox.ValueChanged
+    Private Sub EvaluationTimeLimitBox_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EvaluationTimeLimitBox.ValueChanged
         Dim caObjectNode As CAObjectTreeNode = CType(ObjectTreeView.SelectedNode, CAObjectTreeNode)
         If caObjectNode IsNot Nothing Then
             caObjectNode.m_obj.MethodEvaluationTimeLimit = Convert.ToInt32(EvaluationTimeLimitBox.Value)
@@ -426,7 +424,7 @@ Partial Public Class AdeTestForm
             ' methodName.
             DoCAPictureToStream(CType(x, CAPicture), "image/png", methodName)
         Else
-            VariantToText = CStr(x.ToString)
+            VariantToText = x.ToString
         End If
     End Function
 
@@ -434,63 +432,63 @@ Partial Public Class AdeTestForm
         Dim param1 As String = ObjParam1Box.Text
         Dim param2 As String = ObjParam2Box.Text
 
-        Dim env As CAObjectTreeNode = CType(ObjectTreeView.SelectedNode, CAObjectTreeNode)
-        Dim object1 As ADEW.CAObject = env.m_obj
+        Dim objNode As CAObjectTreeNode = CType(ObjectTreeView.SelectedNode, CAObjectTreeNode)
+        Dim obj As ADEW.CAObject = objNode.m_obj
         Dim tabularResult As Boolean
         Dim tableResult As ADEW.CATable = Nothing
         Dim wantUpdate As Boolean = True
 
         Select Case ObjMethodCombo.Text
             Case "DefTable"
-                tableResult = object1.DefTable()
+                tableResult = obj.DefTable()
                 ObjResValBox.Text = ""
                 ' Only DefTable passes True as the tabular flag of the table node.
                 tabularResult = True
 
             Case "ResultTable"
-                tableResult = object1.ResultTable()
+                tableResult = obj.ResultTable()
                 tabularResult = False
                 ObjResValBox.Text = ""
 
             Case "Evaluate"
                 tabularResult = False
-                tableResult = object1.Evaluate(param1)
+                tableResult = obj.Evaluate(param1)
                 ObjResValBox.Text = ""
 
             Case "CreateDefTable"
                 ' Lines passes the text box contents one element per line.
-                If object1.CreateDefTable(objParam1BoxList.Lines) Then
+                If obj.CreateDefTable(objParam1BoxList.Lines) Then
                     ObjResValBox.Text = "True"
                 Else
                     ObjResValBox.Text = "False"
                 End If
 
             Case "Result"
-                ObjResValBox.Text = VariantToText(object1.Result(), ObjMethodCombo.Text)
+                ObjResValBox.Text = VariantToText(obj.Result(), ObjMethodCombo.Text)
 
             Case "GetAttribute"
-                ObjResValBox.Text = VariantToText(object1.GetAttribute(param1), ObjMethodCombo.Text)
+                ObjResValBox.Text = VariantToText(obj.GetAttribute(param1), ObjMethodCombo.Text)
 
             Case "PictureToFile"
-                DoPictureToFile(object1, param1, param2)
+                DoPictureToFile(obj, param1, param2)
 
             Case "PictureToStream"
-                DoPictureToStream(object1, param2)
+                DoPictureToStream(obj, param2)
 
             Case "SetAttribute"
-                ObjResValBox.Text = CStr(object1.SetAttribute(param1, param2))
+                ObjResValBox.Text = CStr(obj.SetAttribute(param1, param2))
         End Select
 
         ' A returned table becomes a new child node; selecting it raises AfterSelect, which shows
         ' its panel.
         If tableResult IsNot Nothing Then
             Dim tableNode As New CATableTreeNode(tableResult, tabularResult)
-            env.Nodes.Add(tableNode)
+            objNode.Nodes.Add(tableNode)
             ObjectTreeView.SelectedNode = tableNode
             Return
         End If
 
-        If wantUpdate Then env.UpdatePanel(Me)
+        If wantUpdate Then objNode.UpdatePanel(Me)
     End Sub
 
     Private Function DoPictureToFile(ByVal obj As ADEW.CAObject, ByVal filename As String, ByVal mimeType As String) As Boolean
@@ -519,8 +517,7 @@ Partial Public Class AdeTestForm
 
         If rv = True Then
             ' The file should now exist.
-            Dim img As System.Drawing.Image = System.Drawing.Bitmap.FromFile(filename)
-            Dim imageNode As New ImageViewNode(img)
+            Dim imageNode As New ImageViewNode(System.Drawing.Bitmap.FromFile(filename))
             imageNode.Text = "Image : " + filename
             ObjectTreeView.SelectedNode.Nodes.Add(imageNode)
             ObjectTreeView.SelectedNode = imageNode

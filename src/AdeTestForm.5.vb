@@ -128,43 +128,43 @@ Partial Public Class AdeTestForm
         End If
 
         Dim s As String
-        Dim [variant] As Object
+        Dim result As Object
 
         s = Me.ValueBox.Text
         Me.CATableRetValBox.Text = ""
         ' The result is cleared so that the node creation after the Select only runs for methods
         ' that actually returned an object.
-        [variant] = Nothing
+        result = Nothing
         Select Case Me.TableMethodCombo.Text
             Case "SetDataByLabels"
                 Me.CATableRetValBox.Text = tab.SetDataByLabels(s, subscripts).ToString
 
             Case "GetDataByLabels"
-                [variant] = tab.GetDataByLabels(subscripts)
-                If [variant] Is Nothing Then
+                result = tab.GetDataByLabels(subscripts)
+                If result Is Nothing Then
                     ' A Nothing result clears the value box.
                     Me.ValueBox.Text = Nothing
                 Else
-                    Me.ValueBox.Text = Me.VariantToText([variant], Me.TableMethodCombo.Text)
+                    Me.ValueBox.Text = Me.VariantToText(result, Me.TableMethodCombo.Text)
                 End If
 
             Case "SetDataByElements"
                 Me.CATableRetValBox.Text = tab.SetDataByElements(s, subscripts).ToString
 
             Case "GetDataByElements"
-                [variant] = tab.GetDataByElements(subscripts)
-                If [variant] Is Nothing Then
+                result = tab.GetDataByElements(subscripts)
+                If result Is Nothing Then
                     Me.ValueBox.Text = Nothing
                 Else
-                    Me.ValueBox.Text = Me.VariantToText([variant], Me.TableMethodCombo.Text)
+                    Me.ValueBox.Text = Me.VariantToText(result, Me.TableMethodCombo.Text)
                 End If
 
             Case "AtomicValue"
-                [variant] = tab.AtomicValue()
-                If [variant] Is Nothing Then
+                result = tab.AtomicValue()
+                If result Is Nothing Then
                     Me.ValueBox.Text = Nothing
                 Else
-                    Me.ValueBox.Text = Me.VariantToText([variant], Me.TableMethodCombo.Text)
+                    Me.ValueBox.Text = Me.VariantToText(result, Me.TableMethodCombo.Text)
                 End If
 
             Case "GraphToFile"
@@ -177,20 +177,16 @@ Partial Public Class AdeTestForm
 
         ' A table result is tested first so it gets a table node with its grid. Any other CAObject
         ' gets a generic object node. Plain values add no node.
-        If GetType(CATable).IsInstanceOfType([variant]) Then
-            Dim varTab As CATable
+        If TypeOf result Is CATable Then
             Dim newTreeNode As CATableTreeNode
 
-            varTab = [variant]
-            newTreeNode = New CATableTreeNode(varTab, False)
+            newTreeNode = New CATableTreeNode(result, False)
             treeNode.Nodes.Add(newTreeNode)
             Me.ObjectTreeView.SelectedNode = newTreeNode
-        ElseIf GetType(CAObject).IsInstanceOfType([variant]) Then
-            Dim varObject As CAObject
+        ElseIf TypeOf result Is CAObject Then
             Dim newTreeNode As CAObjectTreeNode
 
-            varObject = [variant]
-            newTreeNode = New CAObjectTreeNode(varObject)
+            newTreeNode = New CAObjectTreeNode(result)
             treeNode.Nodes.Add(newTreeNode)
             Me.ObjectTreeView.SelectedNode = newTreeNode
         End If
@@ -529,7 +525,7 @@ Partial Public Class AdeTestForm
         End If
     End Sub
 
-    Private Sub HandleFormat_CheckChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VarTermSentenceCaseRadio.CheckedChanged, VarTermTitleRadio.CheckedChanged, VarTermIdentRadio.CheckedChanged, VarTermCAObjectRadio.CheckedChanged
+    Private Sub HandleFormatRadio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VarTermSentenceCaseRadio.CheckedChanged, VarTermTitleRadio.CheckedChanged, VarTermIdentRadio.CheckedChanged, VarTermCAObjectRadio.CheckedChanged
         Dim r As CARenderingStyle
 
         r = CType(Me.ObjectTreeView.SelectedNode, CARenderingStyleTreeNode).m_rsObj
@@ -562,7 +558,7 @@ Partial Public Class AdeTestForm
         CType(Me.ObjectTreeView.SelectedNode, CARenderingStyleTreeNode).m_rsObj.PictureAsText = Me.PictureAsTextCheckbox.Checked
     End Sub
 
-    Private Sub DefaultEvaluationTimeLimitBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DefaultEvaluationTimeLimitBox.ValueChanged
+    Private Sub DefaultEvaluationTimeLimitBox_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DefaultEvaluationTimeLimitBox.ValueChanged
         Dim engineTreeNode As CAEngineTreeNode
 
         engineTreeNode = CType(Me.ObjectTreeView.SelectedNode, CAEngineTreeNode)

@@ -82,7 +82,7 @@ Class CARenderingStyleTreeNode
         form.NewLineAsCRLFCheckbox.Checked = m_rsObj.NewLineAsCRLF
         form.PictureAsTextCheckbox.Checked = m_rsObj.PictureAsText
         form.DateTimeAsRealCheckBox.Checked = m_rsObj.DateTimeAsReal
-        ' The inverse of StringQuotesRadio_CheckedChanged and HandleFormat_CheckChanged.
+        ' The inverse of StringQuotesRadio_CheckedChanged and HandleFormatRadio_CheckedChanged.
         Select Case m_rsObj.StringQuotes
             Case 2 : form.DoubleQuoteRadio.Checked = True
             Case 1 : form.SingleQuoteRadio.Checked = True
