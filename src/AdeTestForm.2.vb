@@ -1,5 +1,0 @@
-Partial Public Class AdeTestForm
-    Inherits System.Windows.Forms.Form
-
-
-End Class
